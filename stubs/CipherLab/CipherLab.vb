@@ -30,8 +30,10 @@ Public Class CipherLab
             ErrorDescription = "Порт COM" & Порт & " не открыт"
         ElseIf Not Включен() Then
             ErrorDescription = "Терминал на порту COM" & Порт & " не отвечает"
+        Else
+            Return True
         End If
-        Return Enabled AndAlso Включен()
+        Return False
     End Function
 
     Private Function Файл(ByVal Имя As String) As String
