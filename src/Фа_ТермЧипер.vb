@@ -78,7 +78,7 @@ Public Class Фа_ТермЧипер
         ' A nonzero Enabled value is reported as an open port, and the method returns without
         ' attaching again.
         If Результат <> 0 Then 'нет
-            ReportText.Text = "Результат. Порт уже открыт" & Chr(13) & Chr(10)
+            ReportText.Text = "Результат. Порт уже открыт" & vbCrLf
             Exit Sub
         End If
         Dim Параметры As Object()
@@ -98,13 +98,13 @@ Public Class Фа_ТермЧипер
         GetWorkTime()
         ' Only 1 counts as success; any other value is reported together with ErrorDescription.
         If Результат <> 1 Then
-            ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
+            ReportText.Text = ReportText.Text & vbCrLf & _
                         "Результат. Порт не открыт" & _
-                         Cipher.ErrorDescription & Chr(13) & Chr(10) & _
+                         Cipher.ErrorDescription & vbCrLf & _
                          strWorkTime
         Else
-            ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                        "Результат. Порт открыт успешно" & Chr(13) & Chr(10) & _
+            ReportText.Text = ReportText.Text & vbCrLf & _
+                        "Результат. Порт открыт успешно" & vbCrLf & _
                         strWorkTime
         End If
     End Sub
@@ -122,14 +122,14 @@ Public Class Фа_ТермЧипер
         bStates = Cipher.OlePing '; Проверка что терминал включен
         GetWorkTime()
         If Not bStates Then
-            ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
+            ReportText.Text = ReportText.Text & vbCrLf & _
                             "Результат. Терминал не включен. " & _
-                            Cipher.ErrorDescription & Chr(13) & Chr(10) & _
+                            Cipher.ErrorDescription & vbCrLf & _
                             strWorkTime
             ПроверитьТерминал = False
         Else
-            ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                                 "Результат. Терминал  включен" & Chr(13) & Chr(10) & _
+            ReportText.Text = ReportText.Text & vbCrLf & _
+                                 "Результат. Терминал  включен" & vbCrLf & _
                                  strWorkTime
             ПроверитьТерминал = True
         End If
@@ -141,18 +141,18 @@ Public Class Фа_ТермЧипер
         On Error Resume Next
         Dim bStates As Boolean
         ReportText.Refresh()
-        ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & "Команда: проверка готовности терминала"
+        ReportText.Text = ReportText.Text & vbCrLf & "Команда: проверка готовности терминала"
         StartTime()
         bStates = Cipher.OleCurState '; Статус терминала
         GetWorkTime()
         If Not bStates Then
-            ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                    "Результат. Терминал не готов к работе- возможно выключен или не выбран режим главного меню или нет связи" & Chr(13) & Chr(10) & _
+            ReportText.Text = ReportText.Text & vbCrLf & _
+                    "Результат. Терминал не готов к работе- возможно выключен или не выбран режим главного меню или нет связи" & vbCrLf & _
                     strWorkTime
             Return False
         End If
-        ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                   "Результат. Главное меню. Терминал готов к передаче данных" & Chr(13) & Chr(10) & _
+        ReportText.Text = ReportText.Text & vbCrLf & _
+                   "Результат. Главное меню. Терминал готов к передаче данных" & vbCrLf & _
                    strWorkTime
         Пинг = True
         Exit Function
@@ -170,7 +170,7 @@ Public Class Фа_ТермЧипер
             End If
             If Пинг() = False Then
                 MsgBox("Терминал не готов к передаче данных", vbCritical, "Внимание")
-                ReportText.Text &= Chr(13) & Chr(10) & "Чтение из терминала прервано, терминал не готов к передаче данных" & Chr(13) & Chr(10)
+                ReportText.Text &= vbCrLf & "Чтение из терминала прервано, терминал не готов к передаче данных" & vbCrLf
                 Exit Sub
             End If
 
@@ -189,11 +189,11 @@ Public Class Фа_ТермЧипер
             Результат = Cipher.OleDataCount(0)
             ' Only document 0 is unloaded. A count of zero or less stops before any transfer.
             If Результат > 0 Then
-                ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                                  "В терминале к выгрзке записей-" & Результат & Chr(13) & Chr(10)
+                ReportText.Text = ReportText.Text & vbCrLf & _
+                                  "В терминале к выгрзке записей-" & Результат & vbCrLf
             Else
-                ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                  "В терминале к выгрзке записей-" & Результат & Chr(13) & Chr(10)
+                ReportText.Text = ReportText.Text & vbCrLf & _
+                  "В терминале к выгрзке записей-" & Результат & vbCrLf
                 MsgBox("Нет данных в терминале к выгрзке", vbCritical, "Внимание")
                 Exit Sub
             End If
@@ -202,11 +202,11 @@ Public Class Фа_ТермЧипер
             ' The transfer result must be exactly 1; any other value aborts before the file is
             ' read.
             If Результат = 1 Then
-                ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                                  "Чтение из терминала выполнено успешно" & Chr(13) & Chr(10)
+                ReportText.Text = ReportText.Text & vbCrLf & _
+                                  "Чтение из терминала выполнено успешно" & vbCrLf
             Else
-                ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                                  "Файл данных от терминала не передан" & Chr(13) & Chr(10)
+                ReportText.Text = ReportText.Text & vbCrLf & _
+                                  "Файл данных от терминала не передан" & vbCrLf
                 MsgBox("Файл данных от терминала не передан", vbCritical, "Внимание")
                 Exit Sub
             End If
@@ -214,8 +214,8 @@ Public Class Фа_ТермЧипер
             ' Checked even after a successful transfer, because opening a missing file would throw
             ' and land in the Catch.
             If Not File.Exists(FileOut) Then
-                ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                                  "Файл данных от терминала не создан" & Chr(13) & Chr(10)
+                ReportText.Text = ReportText.Text & vbCrLf & _
+                                  "Файл данных от терминала не создан" & vbCrLf
                 MsgBox("Файл данных от терминала не создан", vbCritical, "Внимание")
                 Exit Sub
             End If
@@ -239,13 +239,13 @@ Public Class Фа_ТермЧипер
                             ReportText.Text &= "Шт-код " & Шткод
                         Else
                             колво = Val(item.Trim)
-                            ReportText.Text &= ", Кол-во " & колво & Chr(13) & Chr(10)
+                            ReportText.Text &= ", Кол-во " & колво & vbCrLf
                         End If
                     Next
                 End If
             Loop Until textFromFile Is Nothing
             sr.Close()
-            ReportText.Text &= "Все данные из терминала переданы" & Chr(13) & Chr(10)
+            ReportText.Text &= "Все данные из терминала переданы" & vbCrLf
             Exit Sub
         Catch ex As Exception
             ReportText.Text &= "Не возможно прочитать файл данных от терминала"
@@ -272,7 +272,7 @@ Public Class Фа_ТермЧипер
         Dim idArr As Integer
         Dim arrMainMenu(0 To 9) As Integer
         Dim strResult As String = ""
-        ReportText.Text = "Команда: подготовка к выполнению" & Chr(13) & Chr(10)
+        ReportText.Text = "Команда: подготовка к выполнению" & vbCrLf
         ReportText.Refresh()
         If Пинг() Then
 
@@ -288,7 +288,7 @@ Public Class Фа_ТермЧипер
             ' Replaces the text, dropping the readiness lines written by Пинг.
             ReportText.Text = "Команда: очистить документы терминала"
             For idArr = 0 To 9
-                strResult &= Chr(13) & Chr(10) & "Очистка документа №" & idArr
+                strResult &= vbCrLf & "Очистка документа №" & idArr
                 ' Only a result of 1 counts as cleared.
                 If arrMainMenu(idArr) = 1 Then
                     strResult &= " - Произведена"
@@ -297,13 +297,13 @@ Public Class Фа_ТермЧипер
                 End If
             Next idArr
             ReportText.Text &= strResult
-            ReportText.Text &= Chr(13) & Chr(10) & strWorkTime
+            ReportText.Text &= vbCrLf & strWorkTime
         End If
     End Sub
 
     Private Sub СвободнаяПамятьToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles СвободнаяПамятьToolStripMenuItem.Click
         On Error Resume Next
-        ReportText.Text = "Команда: подготовка к выполнению" & Chr(13) & Chr(10)
+        ReportText.Text = "Команда: подготовка к выполнению" & vbCrLf
         ReportText.Refresh()
         If Пинг() Then
             StartTime()
@@ -314,13 +314,13 @@ Public Class Фа_ТермЧипер
             ReportText.Text = "Команда: получить кол-во свободной памяти в терминале"
             ' Zero or a negative value is reported as an error.
             If Результат > 0 Then
-                ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                                  "Результат. Свободной памяти: " & Результат & Chr(13) & _
-                                  Chr(10) & strWorkTime
+                ReportText.Text = ReportText.Text & vbCrLf & _
+                                  "Результат. Свободной памяти: " & Результат & vbCrLf & _
+                                  strWorkTime
             Else
-                ReportText.Text = ReportText.Text & Chr(13) & Chr(10) & _
-                                  "Результат. Ошибка выполнения" & Cipher.ErrorDescription & Chr(13) & _
-                                  Chr(10) & strWorkTime
+                ReportText.Text = ReportText.Text & vbCrLf & _
+                                  "Результат. Ошибка выполнения" & Cipher.ErrorDescription & vbCrLf & _
+                                  strWorkTime
             End If
         End If
     End Sub
@@ -331,7 +331,7 @@ Public Class Фа_ТермЧипер
         Dim arrMainMenu(0 To 9) As Integer
         Dim strResult As String = ""
 
-        ReportText.Text = "Команда: подготовка к выполнению" & Chr(13) & Chr(10)
+        ReportText.Text = "Команда: подготовка к выполнению" & vbCrLf
         ReportText.Refresh()
 
         If Пинг() Then
@@ -346,7 +346,7 @@ Public Class Фа_ТермЧипер
             ReportText.Text = "Команда: кол-во записей в докумнте"
 
             For idArr = 0 To 9
-                strResult &= Chr(13) & Chr(10) & "Кол-во записей в документе №" & idArr
+                strResult &= vbCrLf & "Кол-во записей в документе №" & idArr
                 ' A negative count means the document could not be read; zero is a valid count.
                 If arrMainMenu(idArr) < 0 Then
                     strResult &= " - Прочитать невозможно!"
@@ -355,7 +355,7 @@ Public Class Фа_ТермЧипер
                 End If
             Next idArr
             ReportText.Text &= strResult
-            ReportText.Text &= Chr(13) & Chr(10) & strWorkTime
+            ReportText.Text &= vbCrLf & strWorkTime
         End If
     End Sub
 
@@ -366,7 +366,7 @@ Public Class Фа_ТермЧипер
         Dim arrMainMenu(0 To 3) As Integer
         Dim strResult As String = ""
 
-        ReportText.Text = "Команда: подготовка к выполнению" & Chr(13) & Chr(10)
+        ReportText.Text = "Команда: подготовка к выполнению" & vbCrLf
         ReportText.Refresh()
 
         If Пинг() Then
@@ -380,7 +380,7 @@ Public Class Фа_ТермЧипер
             ReportText.Text = "Команда: кол-во записей в базе"
 
             For idArr = 1 To 3
-                strResult &= Chr(13) & Chr(10) & "Кол-во записей в Базе №" & idArr
+                strResult &= vbCrLf & "Кол-во записей в Базе №" & idArr
                 If arrMainMenu(idArr) < 0 Then
                     strResult &= " - Прочитать невозможно!"
                 Else
@@ -388,7 +388,7 @@ Public Class Фа_ТермЧипер
                 End If
             Next
             ReportText.Text &= strResult
-            ReportText.Text &= Chr(13) & Chr(10) & strWorkTime
+            ReportText.Text &= vbCrLf & strWorkTime
         End If
     End Sub
     Private Sub НастройкиToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles НастройкиToolStripMenuItem.Click
@@ -398,7 +398,7 @@ Public Class Фа_ТермЧипер
         ' the next open.
         If Результат <> 0 Then
             Cipher.OleDeattach() 'Закрываем порт
-            ReportText.Text = "Команда: Порт закрыт для изменения настроек" & Chr(13) & Chr(10)
+            ReportText.Text = "Команда: Порт закрыт для изменения настроек" & vbCrLf
         Else
             ReportText.Text = ""
         End If
