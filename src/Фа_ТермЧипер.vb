@@ -270,7 +270,7 @@ Public Class Фа_ТермЧипер
     Private Sub ОчиститьТерминалToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ОчиститьТерминалToolStripMenuItem.Click
         On Error Resume Next
         Dim idArr As Integer
-        Dim arrMainMenu(0 To 9) As Integer
+        Dim arrResult(0 To 9) As Integer
         Dim strResult As String = ""
         ReportText.Text = "Команда: подготовка к выполнению" & vbCrLf
         ReportText.Refresh()
@@ -281,7 +281,7 @@ Public Class Фа_ТермЧипер
             ' All ten documents are cleared before anything is reported, so the time shown covers
             ' all ten calls.
             For idArr = 0 To 9
-                arrMainMenu(idArr) = Cipher.OleClearDoc(idArr)
+                arrResult(idArr) = Cipher.OleClearDoc(idArr)
             Next idArr
             GetWorkTime()
 
@@ -290,7 +290,7 @@ Public Class Фа_ТермЧипер
             For idArr = 0 To 9
                 strResult &= vbCrLf & "Очистка документа №" & idArr
                 ' Only a result of 1 counts as cleared.
-                If arrMainMenu(idArr) = 1 Then
+                If arrResult(idArr) = 1 Then
                     strResult &= " - Произведена"
                 Else
                     strResult &= " - Невозможна!"
@@ -328,7 +328,7 @@ Public Class Фа_ТермЧипер
     Private Sub КолвоЗаписейВДокументеToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles КолвоЗаписейВДокументеToolStripMenuItem.Click
         On Error Resume Next
         Dim idArr As Integer
-        Dim arrMainMenu(0 To 9) As Integer
+        Dim arrResult(0 To 9) As Integer
         Dim strResult As String = ""
 
         ReportText.Text = "Команда: подготовка к выполнению" & vbCrLf
@@ -338,7 +338,7 @@ Public Class Фа_ТермЧипер
             StartTime()
 
             For idArr = 0 To 9
-                arrMainMenu(idArr) = Cipher.OleDataCount(idArr)
+                arrResult(idArr) = Cipher.OleDataCount(idArr)
             Next idArr
 
             GetWorkTime()
@@ -348,10 +348,10 @@ Public Class Фа_ТермЧипер
             For idArr = 0 To 9
                 strResult &= vbCrLf & "Кол-во записей в документе №" & idArr
                 ' A negative count means the document could not be read; zero is a valid count.
-                If arrMainMenu(idArr) < 0 Then
+                If arrResult(idArr) < 0 Then
                     strResult &= " - Прочитать невозможно!"
                 Else
-                    strResult &= " - " & arrMainMenu(idArr)
+                    strResult &= " - " & arrResult(idArr)
                 End If
             Next idArr
             ReportText.Text &= strResult
@@ -363,7 +363,7 @@ Public Class Фа_ТермЧипер
         On Error Resume Next
         Dim idArr As Integer
         ' Bases are numbered 1 to 3, so index 0 is never filled.
-        Dim arrMainMenu(0 To 3) As Integer
+        Dim arrResult(0 To 3) As Integer
         Dim strResult As String = ""
 
         ReportText.Text = "Команда: подготовка к выполнению" & vbCrLf
@@ -372,7 +372,7 @@ Public Class Фа_ТермЧипер
         If Пинг() Then
             StartTime()
             For idArr = 1 To 3
-                arrMainMenu(idArr) = Cipher.OleRecordsCount(idArr)
+                arrResult(idArr) = Cipher.OleRecordsCount(idArr)
             Next idArr
 
             GetWorkTime()
@@ -381,10 +381,10 @@ Public Class Фа_ТермЧипер
 
             For idArr = 1 To 3
                 strResult &= vbCrLf & "Кол-во записей в Базе №" & idArr
-                If arrMainMenu(idArr) < 0 Then
+                If arrResult(idArr) < 0 Then
                     strResult &= " - Прочитать невозможно!"
                 Else
-                    strResult &= " - " & arrMainMenu(idArr)
+                    strResult &= " - " & arrResult(idArr)
                 End If
             Next
             ReportText.Text &= strResult
